@@ -1115,9 +1115,43 @@ nextone:
         End If
     End Sub
 
-    Public Function GetExeVersion(ByRef Path As String) As String
-        Return ""
+    ''' <summary>
+    ''' The file's version as "major.minor.build.private".
+    ''' </summary>
+    Public Function GetFileVersion(ByRef Path As String) As String
+        With FileVersionInfo.GetVersionInfo(Path)
+            Return .FileMajorPart & "." & .FileMinorPart & "." & .FileBuildPart & "." & .FilePrivatePart
+        End With
     End Function
+
+    ''' <summary>
+    ''' Major.minor of the running system, such as "10.0": the token an "IF token THEN RUN" step
+    ''' names.
+    ''' </summary>
+    Public Function GetOSVersion() As String
+        Return Environment.OSVersion.Version.Major & "." & Environment.OSVersion.Version.Minor
+    End Function
+
+    ''' <summary>
+    ''' Sets NT to whether this is Windows NT and returns the folder, ending in "", of the program
+    ''' that App Paths records for AppName, or "NOT INSTALLED" when it records none.
+    ''' </summary>
+    Public Function GetAppPath(ByRef AppName As String, ByRef NT As Boolean) As String
+        Dim ExePath As String
+
+        NT = (Environment.OSVersion.Platform = PlatformID.Win32NT)
+        ExePath = Microsoft.Win32.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\" & AppName, "", "")
+        If ExePath = "" Then Return "NOT INSTALLED"
+        Return Left(ExePath, InStrRev(ExePath, "\"))
+    End Function
+
+    ''' <summary>
+    ''' Sets the string value ValueName under HKEY_LOCAL_MACHINE\SOFTWARE\Key\Section, creating the
+    ''' key when needed.
+    ''' </summary>
+    Public Sub WriteIniReg(ByRef Key As String, ByRef Section As String, ByRef ValueName As String, ByRef Value As String)
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\" & Key & "\" & Section, ValueName, Value)
+    End Sub
 
     Public Function GetInfoString(ByRef stringtoget As String) As String
         Return ""
