@@ -62,7 +62,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Set
         End Property
 
-        Public Overrides Sub Refresh()
+        Public Shadows Sub Refresh()
             Dim Names As New List(Of String)
             Dim Mask As String = UCase(If(Pattern = "*.*", "*", Pattern))
             For Each FullName As String In Directory.GetFiles(Folder)
@@ -108,7 +108,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
         End Property
 
-        Public Overrides Sub Refresh()
+        Public Shadows Sub Refresh()
             Folders = Directory.GetDirectories(Folder)
             Array.Sort(Folders, StringComparer.OrdinalIgnoreCase)
             Items.Clear()
