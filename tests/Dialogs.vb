@@ -1,29 +1,36 @@
 ''' <summary>
 ''' Answers the modal dialogs that the code under test opens: a timer, started before the call,
-''' hands each visible modal form in turn to the next answer and records the form's title.
+''' hands the newest visible modal form to the next answer and records its title and message.
 ''' </summary>
 Friend Class Dialogs
     Implements IDisposable
 
     Private ReadOnly Answers As Queue(Of Action(Of Form))
-    Private WithEvents Ticker As New Timer With {.Interval = 200}
+    Private Ticker As Timer
     Public ReadOnly Titles As New List(Of String)
     Public ReadOnly Messages As New List(Of String)
 
     Public Sub New(ParamArray Answers As Action(Of Form)())
         Me.Answers = New Queue(Of Action(Of Form))(Answers)
+        StartTicker()
+    End Sub
+
+    ''' <summary>A fresh timer for each answer, so that a dialog an answer opens is answered too.</summary>
+    Private Sub StartTicker()
+        Ticker = New Timer With {.Interval = 200}
+        AddHandler Ticker.Tick, AddressOf Ticker_Tick
         Ticker.Start()
     End Sub
 
-    Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
-        For Each Open As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
-            If Open.Modal AndAlso Open.Visible AndAlso Answers.Count > 0 Then
-                Titles.Add(Open.Text)
-                Messages.Add(CStr(If(Open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Open), "")))
-                Answers.Dequeue()(Open)
-                Exit For
-            End If
-        Next
+    Private Sub Ticker_Tick(sender As Object, e As EventArgs)
+        Dim Open As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(Candidate) Candidate.Modal AndAlso Candidate.Visible)
+        If Open Is Nothing Then Exit Sub
+        DirectCast(sender, Timer).Dispose()
+        Titles.Add(Open.Text)
+        Messages.Add(CStr(If(Open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Open), "")))
+        Dim Answer As Action(Of Form) = Answers.Dequeue()
+        If Answers.Count > 0 Then StartTicker()
+        Answer(Open)
     End Sub
 
     ''' <summary>Closes a message box with the given result.</summary>
