@@ -1133,7 +1133,7 @@ nextone:
     End Function
 
     ''' <summary>
-    ''' Sets NT to whether this is Windows NT and returns the folder, ending in "", of the program
+    ''' Sets NT to whether this is Windows NT and returns the folder, ending in "\", of the program
     ''' that App Paths records for AppName, or "NOT INSTALLED" when it records none.
     ''' </summary>
     Public Function GetAppPath(ByRef AppName As String, ByRef NT As Boolean) As String

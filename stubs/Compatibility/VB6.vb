@@ -38,17 +38,11 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         End Property
     End Class
 
-    ''' <summary>Lists the names of the files in Path that match Pattern.</summary>
-    Public Class FileListBox
+    ''' <summary>A list box that lists what a folder, Path, holds.</summary>
+    Public MustInherit Class FolderListBox
         Inherits ListBox
 
         Private Folder As String = CurDir()
-        Public Property Pattern As String = "*.*"
-        Public Property Archive As Boolean = True
-        Public Property Hidden As Boolean
-        Public Property Normal As Boolean = True
-        Public Property [ReadOnly] As Boolean = True
-        Public Property [System] As Boolean
 
         ''' <summary>A folder that does not exist throws DirectoryNotFoundException (VB error 76).</summary>
         Public Property Path As String
@@ -62,10 +56,30 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Set
         End Property
 
+        ''' <summary>Lists Path anew. It shadows Control.Refresh, which Mono calls itself on repaints.</summary>
         Public Shadows Sub Refresh()
+            ListFolder()
+            MyBase.Refresh()
+        End Sub
+
+        Protected MustOverride Sub ListFolder()
+    End Class
+
+    ''' <summary>Lists the names of the files in Path that match Pattern.</summary>
+    Public Class FileListBox
+        Inherits FolderListBox
+
+        Public Property Pattern As String = "*.*"
+        Public Property Archive As Boolean = True
+        Public Property Hidden As Boolean
+        Public Property Normal As Boolean = True
+        Public Property [ReadOnly] As Boolean = True
+        Public Property [System] As Boolean
+
+        Protected Overrides Sub ListFolder()
             Dim Names As New List(Of String)
             Dim Mask As String = UCase(If(Pattern = "*.*", "*", Pattern))
-            For Each FullName As String In Directory.GetFiles(Folder)
+            For Each FullName As String In Directory.GetFiles(Path)
                 Dim Attributes As FileAttributes = File.GetAttributes(FullName)
                 If (Attributes And FileAttributes.Hidden) <> 0 And Not Hidden Then Continue For
                 If (Attributes And FileAttributes.System) <> 0 And Not [System] Then Continue For
@@ -74,27 +88,14 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Names.Sort(StringComparer.OrdinalIgnoreCase)
             Items.Clear()
             Items.AddRange(Names.ToArray())
-            MyBase.Refresh()
         End Sub
     End Class
 
     ''' <summary>Lists the subfolders of Path; DirList(i) is the full path of subfolder i.</summary>
     Public Class DirListBox
-        Inherits ListBox
+        Inherits FolderListBox
 
-        Private Folder As String = CurDir()
         Private Folders As String() = {}
-
-        Public Property Path As String
-            Get
-                Return Folder
-            End Get
-            Set(ByVal NewPath As String)
-                If Not Directory.Exists(NewPath) Then Throw New DirectoryNotFoundException("Path not found")
-                Folder = NewPath
-                Refresh()
-            End Set
-        End Property
 
         Public ReadOnly Property DirList(ByVal Index As Integer) As String
             Get
@@ -108,14 +109,13 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
         End Property
 
-        Public Shadows Sub Refresh()
-            Folders = Directory.GetDirectories(Folder)
+        Protected Overrides Sub ListFolder()
+            Folders = Directory.GetDirectories(Path)
             Array.Sort(Folders, StringComparer.OrdinalIgnoreCase)
             Items.Clear()
             For Each FullName As String In Folders
                 Items.Add(IO.Path.GetFileName(FullName))
             Next
-            MyBase.Refresh()
         End Sub
     End Class
 
