@@ -1,13 +1,12 @@
 ''' <summary>
 ''' Answers the modal dialogs that the code under test opens: a timer, started before the call,
-''' hands the newest visible modal form to the next answer and records its title and message.
+''' hands the newest visible modal form to the next answer and records its message.
 ''' </summary>
 Friend Class Dialogs
     Implements IDisposable
 
     Private ReadOnly Answers As Queue(Of Action(Of Form))
     Private Ticker As Timer
-    Public ReadOnly Titles As New List(Of String)
     Public ReadOnly Messages As New List(Of String)
 
     Public Sub New(ParamArray Answers As Action(Of Form)())
@@ -26,7 +25,6 @@ Friend Class Dialogs
         Dim Open As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(Candidate) Candidate.Modal AndAlso Candidate.Visible)
         If Open Is Nothing Then Exit Sub
         DirectCast(sender, Timer).Dispose()
-        Titles.Add(Open.Text)
         Messages.Add(CStr(If(Open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Open), "")))
         Dim Answer As Action(Of Form) = Answers.Dequeue()
         If Answers.Count > 0 Then StartTicker()

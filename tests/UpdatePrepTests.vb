@@ -31,7 +31,7 @@ Public Class UpdatePrepTests
         MakeFile(NewFolder, "b.txt", #1/1/2024#)
         Using Answers As New Dialogs(Dialogs.Reply(DialogResult.OK))
             Prep.txtPath(1).Text = NewFolder & "missing"
-            Assert.Empty(Answers.Titles)
+            Assert.Empty(Answers.Messages)
         End Using
         Assert.False(Prep.filUpdate.Enabled)
 
@@ -57,8 +57,10 @@ Public Class UpdatePrepTests
         Assert.True(Prep.cmdCreate.Enabled)
 
         Prep.filUpdate.ClearSelected()
-        Compare(Folder("empty"), NewFolder)
+        Dim EmptyFolder As String = Folder("empty")
+        Compare(EmptyFolder, NewFolder)
         Assert.Equal({"a.txt", "b.txt", "c.txt"}, Prep.filUpdate.SelectedItems.Cast(Of String))
+        Directory.Delete(Path.GetDirectoryName(EmptyFolder), True)
     End Sub
 
     <Fact>
