@@ -25,7 +25,7 @@ Friend Class frmUpdatePrep
                 If UCase(filUpdate.Items(x)) = UCase(filOld.Items(y)) Then
                     ' Names match without regard to case. A file is selected when its timestamps
                     ' differ in either direction, not only when the new one is later.
-                    If FileDateTime(txtPath(0).Text & "\" & filOld.Items(y)) <> FileDateTime(txtPath(1).Text & "\" & filUpdate.Items(x)) Then filUpdate.SetSelected(x, True)
+                    If FileDateTime(filOld.Path & "\" & filOld.Items(y)) <> FileDateTime(filUpdate.Path & "\" & filUpdate.Items(x)) Then filUpdate.SetSelected(x, True)
                     Exit For
                 End If
             Next

@@ -56,6 +56,12 @@ Public Class UpdatePrepTests
         Assert.Equal({"b.txt", "c.txt"}, Prep.filUpdate.SelectedItems.Cast(Of String))
         Assert.True(Prep.cmdCreate.Enabled)
 
+        ' A path that does not exist leaves the old list on its folder, which Compare reads.
+        Prep.filUpdate.ClearSelected()
+        Prep.txtPath(0).Text = OldFolder & "x"
+        Prep.cmdCompare.PerformClick()
+        Assert.Equal({"b.txt", "c.txt"}, Prep.filUpdate.SelectedItems.Cast(Of String))
+
         Prep.filUpdate.ClearSelected()
         Dim EmptyFolder As String = Folder("empty")
         Compare(EmptyFolder, NewFolder)
