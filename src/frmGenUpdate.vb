@@ -60,7 +60,7 @@ Friend Class frmGenUpdate
 				My.Computer.FileSystem.CreateDirectory(SysRoot & "trcup\")
 			End If
 			
-			My.Computer.FileSystem.DeleteFile(SysRoot & "trcup\*.*")
+			Kill(SysRoot & "trcup\*.*")
 
             On Error GoTo Err_Handler
 
@@ -344,12 +344,11 @@ Friend Class frmGenUpdate
 
                         If UCase(DestDir) Like "*.OCX" Or UCase(DestDir) Like "*.DLL" Then
                             If NT = True Then
-                                ' regsvr32 runs silently with the bare file name taken from field
-                                ' 2 of the step.
-                                StrTmp = SysRoot & "\system32\regsvr32.exe /s " & TEXTRACT(STmp, 2, "$")
+                                ' regsvr32 from the system folder runs silently on the copied file.
+                                StrTmp = System.Environment.SystemDirectory & "\regsvr32.exe /s """ & DestDir & """"
                                 Call SyncShell(StrTmp, 5, False, True)
                             Else
-                                StrTmp = SysRoot & "\system\regsvr32.exe /s " & TEXTRACT(STmp, 2, "$")
+                                StrTmp = System.Environment.SystemDirectory & "\regsvr32.exe /s """ & DestDir & """"
                                 Call SyncShell(StrTmp, 5, False, True)
                             End If
                         End If
@@ -567,13 +566,14 @@ Err_Handler:
         fSecurity.SetAccessRuleProtection(False, False)
         System.IO.File.SetAccessControl(fileName, fSecurity)
 
+FINISH:
         Exit Sub
 
 Err_Handler:
         Select Case Err.Number
             Case Else
                 MsgBox(Err.Description & Err.Number & "On UpdateLoad")
-                Resume
+                Resume FINISH
         End Select
     End Sub
 End Class
