@@ -278,19 +278,20 @@ Module BNSFTUTIL
     Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
 
     ''' <summary>
-    ''' Pauses for WaitCntr seconds by polling Timer (seconds since midnight) and calling DoEvents
-    ''' on every pass, so the window keeps painting and taking input. Other event handlers can run
-    ''' during the wait, and the loop keeps the processor busy.
+    ''' Pauses for WaitCntr seconds by polling the clock and calling DoEvents on every pass, so the
+    ''' window keeps painting and taking input. Other event handlers can run during the wait, and
+    ''' each pass sleeps briefly so the loop does not keep the processor busy.
     ''' </summary>
     Public Sub Wait(ByRef WaitCntr As Integer)
 
         Dim rc As Object
         'Replaces visual basic delay statement
 
-        rc = DateAndTime.Timer
+        rc = DateAndTime.Now.AddSeconds(WaitCntr)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop While DateAndTime.Timer <= rc + WaitCntr
+            System.Threading.Thread.Sleep(10)
+        Loop While DateAndTime.Now <= rc
     End Sub
 
     ''' <summary>
@@ -355,21 +356,25 @@ Module BNSFTUTIL
 
         If CTEMP = 1 Then
             n5 = InStr(1, C8, Mark)
+            ' Text with no delimiter is the one field. An empty string still raises an error, which
+            ' CheckSqlversion takes as no version read.
+            If n5 = 0 And C3 > 0 Then n5 = C3 + 1
             M5 = Mid(C8, 1, n5 - 1)
         Else
             n5 = 0
             For KK = 1 To CTEMP
                 C7 = n5
                 n5 = InStr(n5 + 1, C8, Mark)
-                ' For CTEMP above 1, when there are fewer than CTEMP delimiters the whole trimmed
-                ' string is returned rather than a field.
+                ' For CTEMP above 1, when there are fewer than CTEMP - 1 delimiters the whole
+                ' trimmed string is returned rather than a field.
                 If n5 = 0 And KK < CTEMP Then
                     TEXTRACT = C8
                     Exit Function
                 End If
             Next KK
+            ' With no delimiter after the last field, the field runs to the end of the string.
             If n5 = 0 Then
-                M5 = Trim(C8)
+                M5 = Trim(Mid(C8, C7 + 1))
             Else
                 ' C7 holds the position of the previous delimiter, so the field is the text
                 ' strictly between the two.
@@ -470,8 +475,8 @@ Module BNSFTUTIL
         Dim rc As Integer
         Dim Goof As Short
 
-        SHFileOp.pFrom = Source
-        SHFileOp.pTo = Destination
+        SHFileOp.pFrom = Source & vbNullChar & vbNullChar
+        SHFileOp.pTo = Destination & vbNullChar & vbNullChar
         SHFileOp.lpszProgressTitle = ProgressTitle
         If Move Then
             SHFileOp.wFunc = FO_MOVE
@@ -502,8 +507,8 @@ Module BNSFTUTIL
         Dim rc, X As Integer
         Dim BadCnt As Short
 
-        SHFileOp.pFrom = Source
-        SHFileOp.pTo = Destination
+        SHFileOp.pFrom = Source & vbNullChar & vbNullChar
+        SHFileOp.pTo = Destination & vbNullChar & vbNullChar
         SHFileOp.lpszProgressTitle = ProgressTitle
         SHFileOp.wFunc = FO_COPY
         ' FOF_SILENT suppresses the progress dialog, unlike APIFileCopy, and FOF_NOCONFIRMATION
@@ -595,9 +600,8 @@ nextone:
             lngResult = ShellExecute(0, "Open", strFilePath, strParms, strDir, ShowMode)
         End If
 
-        ' ShellExecute returns a value above 32 on success and 32 or less on error. Each listed
-        ' error value shows a message box and returns 0. Any other value, including a success
-        ' value, returns -1 with no message.
+        ' ShellExecute returns a value above 32 on success and 32 or less on error. Each error
+        ' value shows a message box and returns 0. A success value returns -1 with no message.
         Select Case lngResult
             Case 0
                 Call MsgBox("Insufficent system memory or corrupt program file.", MsgBoxStyle.OkOnly, "Error running " & strFilePath)
@@ -647,8 +651,11 @@ nextone:
             Case 21
                 Call MsgBox("Program requires Windows 32-bit extensions.", MsgBoxStyle.OkOnly, "Error running " & strFilePath)
                 Execute_Program = 0
-            Case Else
+            Case Is > 32
                 Execute_Program = -1
+            Case Else
+                Call MsgBox("Error " & CStr(lngResult) & ".", MsgBoxStyle.OkOnly, "Error running " & strFilePath)
+                Execute_Program = 0
         End Select
     End Function
 
@@ -878,6 +885,12 @@ nextone:
                     Exit For
                 End If
             Next K
+            ' When no numerator up to 1000 gives a whole denominator, 1000 is paired with the
+            ' nearest whole one.
+            If K > 1000 Then
+                K = 1000
+                P1 = System.Math.Round(P1)
+            End If
             S1 = CStr(K) & "/" & CStr(P1)
             'CONVERT TO STRING AND ADD THE Number
             Fractionize = N1 & " " & S1
@@ -900,12 +913,12 @@ nextone:
         'will do anything if DoEvents frequency is too long.
 
         Dim DELAY As Object
-        DELAY = System.DateTime.FromOADate(TimeOfDay.ToOADate + System.DateTime.FromOADate(0.00002).ToOADate)
+        DELAY = System.DateTime.FromOADate(Now.ToOADate + System.DateTime.FromOADate(0.00002).ToOADate)
         Do
             ' With Events False no messages are processed inside the loop, so the window neither
             ' repaints nor reacts to input until the loop ends.
             If Events Then System.Windows.Forms.Application.DoEvents()
-        Loop While TimeOfDay <= DELAY
+        Loop While Now <= DELAY
 
     End Sub
 

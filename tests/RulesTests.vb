@@ -56,6 +56,36 @@ Public Class RulesTests
         Assert.Equal("c.txt", TEXTRACT("APPPATH\SUB\$c.txt$", 2, "$"))
         Assert.Equal(vbLf & "b", TEXTRACT("a" & vbCrLf & "b" & vbCrLf & "c", 2, vbCrLf))
         Assert.Equal("a$b$", TEXTRACT("a$b$", 4, "$"))
+        Assert.Equal("setup.exe", TEXTRACT("DOSRUN x$setup.exe", 2, "$"))
+        Assert.Equal("11", TEXTRACT("11", 1, "."))
+    End Sub
+
+    <Fact>
+    Public Sub WaitAndTwoSecondDelayEndAndLeaveTheProcessorIdle()
+        Dim Started As Date = Now
+        Dim Busy As TimeSpan = Process.GetCurrentProcess().TotalProcessorTime
+        Wait(1)
+        Assert.InRange(Process.GetCurrentProcess().TotalProcessorTime - Busy, TimeSpan.Zero, TimeSpan.FromSeconds(0.5))
+        Assert.InRange((Now - Started).TotalSeconds, 1, 5)
+
+        Dim Delay As New Threading.Thread(Sub() TwoSecondDelay(False)) With {.IsBackground = True}
+        Delay.Start()
+        Assert.True(Delay.Join(5000))
+    End Sub
+
+    <Fact>
+    Public Sub FractionizeGivesAFractionForTheDecimalPart()
+        Assert.Equal("1 1/2", Fractionize(1.5))
+        Assert.Equal("1 1000/3000", Fractionize(1.3333))
+    End Sub
+
+    <Fact>
+    Public Sub AddFileSecurityReportsAFailureOnce()
+        Dim Update As New frmGenUpdate
+        Using Asked As New Dialogs(Dialogs.Reply(DialogResult.OK), Sub(Box) Throw New Exception("asked again"))
+            Update.AddFileSecurity(Path.Combine(Path.GetTempPath(), "missing" & Guid.NewGuid().ToString("N")))
+            Assert.Single(Asked.Messages)
+        End Using
     End Sub
 
     <Fact>
