@@ -58,8 +58,7 @@ Public Class UpdatePrepTests
 
         ' A path that does not exist leaves the old list on its folder, which Compare reads.
         Prep.filUpdate.ClearSelected()
-        Prep.txtPath(0).Text = OldFolder & "x"
-        Prep.cmdCompare.PerformClick()
+        Compare(OldFolder & "x", NewFolder)
         Assert.Equal({"b.txt", "c.txt"}, Prep.filUpdate.SelectedItems.Cast(Of String))
 
         Prep.filUpdate.ClearSelected()
