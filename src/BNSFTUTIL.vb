@@ -284,14 +284,14 @@ Module BNSFTUTIL
     ''' </summary>
     Public Sub Wait(ByRef WaitCntr As Integer)
 
-        Dim rc As Object
+        Dim Deadline As Object
         'Replaces visual basic delay statement
 
-        rc = DateAndTime.Now.AddSeconds(WaitCntr)
+        Deadline = DateAndTime.Now.AddSeconds(WaitCntr)
         Do
             System.Windows.Forms.Application.DoEvents()
             System.Threading.Thread.Sleep(10)
-        Loop While DateAndTime.Now <= rc
+        Loop While DateAndTime.Now <= Deadline
     End Sub
 
     ''' <summary>
@@ -318,70 +318,65 @@ Module BNSFTUTIL
     ' Hide or show Taskbar - uses a boolean passed as "ShowTaskbar"
     Public Sub ShowTaskBar(ByRef Show As Boolean)
 
-        Dim lngCalTray As Integer
-        Dim lngCalWindow As Integer
-        Dim strCalTray As String
-        Dim strCalWindow As String
-        strCalTray = "Shell_traywnd"
-        strCalWindow = vbNullString
+        Dim lngTray As Integer
         ' If no window of this class exists FindWindow returns 0, and the SetWindowPos calls then
         ' have no window to act on.
-        lngCalTray = FindWindow(strCalTray, strCalWindow)
+        lngTray = FindWindow("Shell_traywnd", vbNullString)
 
         If Show Then
-            SetWindowPos(lngCalTray, 0, 0, 0, 0, 0, SWP_SHOWWINDOW)
+            SetWindowPos(lngTray, 0, 0, 0, 0, 0, SWP_SHOWWINDOW)
         Else
-            SetWindowPos(lngCalTray, 0, 0, 0, 0, 0, SWP_HIDEWINDOW)
+            SetWindowPos(lngTray, 0, 0, 0, 0, 0, SWP_HIDEWINDOW)
         End If
 
     End Sub
 
     ' Syntactic sugar
-    Public Function TEXTRACT(ByRef C8 As String, ByRef CTEMP As Short, ByRef Mark As String) As String
+    Public Function TEXTRACT(ByRef Record As String, ByRef FieldNum As Short, ByRef Mark As String) As String
 
-        Dim KK As Short
-        Dim M5 As String
-        Dim n5 As Object
-        Dim C7, I6, M4, j6 As Integer
-        Dim C3 As Double
-        '' Returns the field in a DELIMITED text string as specified by CTEMP
+        Dim FieldCtr As Short
+        Dim FieldText As String
+        Dim MarkPos As Object
+        Dim PrevMarkPos As Integer
+        Dim RecordLen As Double
+        '' Returns the field in a DELIMITED text string as specified by FieldNum
         '' And Mark as the field delimiter.  NOTE:  THIS IS NOT
         '' identical to parse string. Null sub strings are valid.
         '' This is designed specifically for parsing tabular data file
         '' records where data is specifically defined by position.......
-        C8 = RTrim(C8)
-        C3 = Len(C8)
+        Record = RTrim(Record)
+        RecordLen = Len(Record)
 
-        If CTEMP < 1 Then CTEMP = 1
+        If FieldNum < 1 Then FieldNum = 1
 
-        If CTEMP = 1 Then
-            n5 = InStr(1, C8, Mark)
+        If FieldNum = 1 Then
+            MarkPos = InStr(1, Record, Mark)
             ' Text with no delimiter is the one field. An empty string still raises an error, which
             ' CheckSqlversion takes as no version read.
-            If n5 = 0 And C3 > 0 Then n5 = C3 + 1
-            M5 = Mid(C8, 1, n5 - 1)
+            If MarkPos = 0 And RecordLen > 0 Then MarkPos = RecordLen + 1
+            FieldText = Mid(Record, 1, MarkPos - 1)
         Else
-            n5 = 0
-            For KK = 1 To CTEMP
-                C7 = n5
-                n5 = InStr(n5 + 1, C8, Mark)
-                ' For CTEMP above 1, when there are fewer than CTEMP - 1 delimiters the whole
+            MarkPos = 0
+            For FieldCtr = 1 To FieldNum
+                PrevMarkPos = MarkPos
+                MarkPos = InStr(MarkPos + 1, Record, Mark)
+                ' For FieldNum above 1, when there are fewer than FieldNum - 1 delimiters the whole
                 ' trimmed string is returned rather than a field.
-                If n5 = 0 And KK < CTEMP Then
-                    TEXTRACT = C8
+                If MarkPos = 0 And FieldCtr < FieldNum Then
+                    TEXTRACT = Record
                     Exit Function
                 End If
-            Next KK
+            Next FieldCtr
             ' With no delimiter after the last field, the field runs to the end of the string.
-            If n5 = 0 Then
-                M5 = Trim(Mid(C8, C7 + 1))
+            If MarkPos = 0 Then
+                FieldText = Trim(Mid(Record, PrevMarkPos + 1))
             Else
-                ' C7 holds the position of the previous delimiter, so the field is the text
-                ' strictly between the two.
-                M5 = Mid(C8, C7 + 1, n5 - C7 - 1)
+                ' PrevMarkPos holds the position of the previous delimiter, so the field is the
+                ' text strictly between the two.
+                FieldText = Mid(Record, PrevMarkPos + 1, MarkPos - PrevMarkPos - 1)
             End If
         End If
-        TEXTRACT = M5
+        TEXTRACT = FieldText
 
     End Function
 
@@ -397,7 +392,6 @@ Module BNSFTUTIL
         '***************************************************************
 
         Const Enable As Boolean = True
-        Dim X As String
         Dim lReturn As Integer, lhWnd As Integer
 
         ShowTaskBar(Not Disable)
@@ -406,8 +400,6 @@ Module BNSFTUTIL
         '** Get the window classname and caption text of the taskbar
         '**     (Use Sniper.exe to determine the window class name)
         '************************************************************
-        X = "Shell_TrayWnd"
-
         lhWnd = FindWindow("Shell_TrayWnd", "")
 
         '************************************************************
@@ -438,7 +430,7 @@ Module BNSFTUTIL
     End Function
 
     ' Syntactic sugar
-    Public Sub INSERT(ByRef InsertStr As Object, ByRef ModStr As Object, ByVal NN As Integer, ByVal Mark As String)
+    Public Sub INSERT(ByRef InsertStr As Object, ByRef ModStr As Object, ByVal MarkNum As Integer, ByVal Mark As String)
 
         Dim InStrg As String
         Dim OutStr As String
@@ -452,7 +444,7 @@ Module BNSFTUTIL
         Do
             NTemp = NTemp + 1
             iPoint = InStr(iPoint + 1, ModStr, Mark)
-        Loop Until NTemp = NN
+        Loop Until NTemp = MarkNum
 
         InStrg = Mid(ModStr, 1, iPoint - 1)
         If InStrg = Mark Then InStrg = ""
@@ -473,7 +465,6 @@ Module BNSFTUTIL
 
         Dim SHFileOp As SHFILEOPSTRUCT
         Dim rc As Integer
-        Dim Goof As Short
 
         SHFileOp.pFrom = Source & vbNullChar & vbNullChar
         SHFileOp.pTo = Destination & vbNullChar & vbNullChar
@@ -488,7 +479,6 @@ Module BNSFTUTIL
         ' progress dialog.
         SHFileOp.fFlags = FOF_ALLOWUNDO Or FOF_NOCONFIRMATION
 
-        Goof = 0
         rc = SHFileOperation(SHFileOp)
 
         ' SHFileOperation returns 0 on success; any other value gives False.
@@ -504,7 +494,7 @@ Module BNSFTUTIL
     Public Function SwipeAPIFileCopy(ByRef Source As String, ByRef Destination As String, ByRef ProgressTitle As String) As Boolean
 
         Dim SHFileOp As SHFILEOPSTRUCT
-        Dim rc, X As Integer
+        Dim rc, Pause As Integer
         Dim BadCnt As Short
 
         SHFileOp.pFrom = Source & vbNullChar & vbNullChar
@@ -527,16 +517,16 @@ nextone:
             ' BadCnt counts failures and the message appears on the fourth one, so the copy is
             ' tried four times in all before returning False.
             If BadCnt > 3 Then
-                Call MsgBox("Ralvirio is unable to send swipe files to the server.  Please verify that the network is up.  (" & CStr(rc) & ")")
+                Call MsgBox("Ralvirio is unable to send swipe files to the server.  Please verify that the network is up.  (" & rc & ")")
                 SwipeAPIFileCopy = False
                 Exit Function
             Else
                 Randomize()
-                ' X is an Integer, so the random 0.0 to 0.9 is rounded on assignment. Digits 0 to
-                ' 5 give 0 (0.5 rounds to even) and 6 to 9 give 1, so the pause before a retry is
-                ' 0 or 1 second.
-                X = CDbl("0." & Mid(CStr(Rnd()), 3, 1))
-                Wait(X)
+                ' Pause is an Integer, so the random 0.0 to 0.9 is rounded on assignment. Digits
+                ' 0 to 5 give 0 (0.5 rounds to even) and 6 to 9 give 1, so the pause before a
+                ' retry is 0 or 1 second.
+                Pause = CDbl("0." & Mid(CStr(Rnd()), 3, 1))
+                Wait(Pause)
                 GoTo nextone
             End If
         End If
@@ -654,7 +644,7 @@ nextone:
             Case Is > 32
                 Execute_Program = -1
             Case Else
-                Call MsgBox("Error " & CStr(lngResult) & ".", MsgBoxStyle.OkOnly, "Error running " & strFilePath)
+                Call MsgBox("Error " & lngResult & ".", MsgBoxStyle.OkOnly, "Error running " & strFilePath)
                 Execute_Program = 0
         End Select
     End Function
@@ -665,9 +655,9 @@ nextone:
     Public Function SerializeDateTime() As String
 
         Dim SS, HH, MM, DD, MO As String
-        Dim KK As DateTime
+        Dim CurTime As DateTime
 
-        KK = TimeOfDay
+        CurTime = TimeOfDay
 
         If Month(Today) > 9 Then
             MO = CStr(Month(Today))
@@ -681,20 +671,20 @@ nextone:
             DD = "0" & CStr(Day(Today))
         End If
 
-        If Hour(KK) > 9 Then
-            HH = CStr(Hour(KK))
+        If Hour(CurTime) > 9 Then
+            HH = CStr(Hour(CurTime))
         Else
-            HH = "0" & CStr(Hour(KK))
+            HH = "0" & CStr(Hour(CurTime))
         End If
 
-        If Minute(KK) > 9 Then
-            MM = CStr(Minute(KK))
+        If Minute(CurTime) > 9 Then
+            MM = CStr(Minute(CurTime))
         Else
-            MM = "0" & CStr(Minute(KK))
+            MM = "0" & CStr(Minute(CurTime))
         End If
 
-        If Second(KK) > 9 Then
-            SS = Left(CStr(Second(KK)), 1)
+        If Second(CurTime) > 9 Then
+            SS = Left(CStr(Second(CurTime)), 1)
         Else
             SS = "0"
         End If
@@ -820,8 +810,8 @@ nextone:
         Dim iTwo As Short
         Dim iPoint As Integer
 
-        LenIncrement = CShort(Len(strNew))
-        LenDecrement = CShort(Len(strOld))
+        LenIncrement = Len(strNew)
+        LenDecrement = Len(strOld)
         iPoint = 1
         blnUpdated = False
 
@@ -859,41 +849,41 @@ nextone:
     '            (i.e. 1.2532 = 1 1/2)
     Public Function Fractionize(ByRef Number As Single) As String
 
-        Dim S1 As String
-        Dim Int As Short
-        Dim K As Short
+        Dim FracStr As String
+        Dim DotPos As Short
+        Dim Numerator As Short
         Dim Deci As Single
-        Dim P1 As Single
-        Dim N1 As String
+        Dim Denominator As Single
+        Dim WholePart As String
 
-        Int = InStr(CStr(Number), ".")
-        If Int = 0 Then
+        DotPos = InStr(CStr(Number), ".")
+        If DotPos = 0 Then
             Fractionize = CStr(Number)
         Else
             'SET BASE VALUES
-            N1 = Mid(CStr(Number), 1, Int - 1)
-            S1 = Mid(CStr(Number), Int)
-            Deci = CSng(S1)
-            For K = 1 To 1000
+            WholePart = Mid(CStr(Number), 1, DotPos - 1)
+            FracStr = Mid(CStr(Number), DotPos)
+            Deci = CSng(FracStr)
+            For Numerator = 1 To 1000
                 'DIVIDE BY 1 THROUGH 1000
-                P1 = K / Deci
-                'SEE IF PI = INTEGER
-                If InStr(CStr(P1), ".") = 0 Then
+                Denominator = Numerator / Deci
+                'SEE IF Denominator = INTEGER
+                If InStr(CStr(Denominator), ".") = 0 Then
                     'GET FRACTION,FOR ULTIMATE OUTPUT
-                    'RESET DECI TO PI
+                    'RESET DECI TO Denominator
                     'THIS FOR K8 NORMAL REPORTING OF VALS
                     Exit For
                 End If
-            Next K
+            Next Numerator
             ' When no numerator up to 1000 gives a whole denominator, 1000 is paired with the
             ' nearest whole one.
-            If K > 1000 Then
-                K = 1000
-                P1 = System.Math.Round(P1)
+            If Numerator > 1000 Then
+                Numerator = 1000
+                Denominator = System.Math.Round(Denominator)
             End If
-            S1 = CStr(K) & "/" & CStr(P1)
+            FracStr = CStr(Numerator) & "/" & CStr(Denominator)
             'CONVERT TO STRING AND ADD THE Number
-            Fractionize = N1 & " " & S1
+            Fractionize = WholePart & " " & FracStr
         End If
     End Function
 
@@ -913,7 +903,7 @@ nextone:
         'will do anything if DoEvents frequency is too long.
 
         Dim DELAY As Object
-        DELAY = System.DateTime.FromOADate(Now.ToOADate + System.DateTime.FromOADate(0.00002).ToOADate)
+        DELAY = System.DateTime.FromOADate(Now.ToOADate + 0.00002)
         Do
             ' With Events False no messages are processed inside the loop, so the window neither
             ' repaints nor reacts to input until the loop ends.
@@ -936,41 +926,41 @@ nextone:
 
         On Error Resume Next
 
-        Dim FF, iPos, FillLength, StartPos As Short
+        Dim FF, iPos, EOLLength, StartPos As Short
         Dim IFile, Chunks, lpos, FSize, FLength As Integer
-        Dim BuffLength As String
+        Dim Block As String
         Dim Newline As String
         Dim Cnt As Integer
 
         Newline = FileEOLChars(strFileName)
-        FillLength = CShort(Len(Newline))
+        EOLLength = Len(Newline)
         ' With no line ending found, a non-empty file counts as one line and an empty file as 0.
-        If FillLength = 0 Then
+        If EOLLength = 0 Then
             If FileLen(strFileName) > 0 Then FileLineCount = 1
             Exit Function
         End If
-        BuffLength = Space(31477)
+        Block = Space(31477)
         FF = FreeFile()
         FileOpen(FF, strFileName, OpenMode.Input)
-        FSize = CInt(LOF(FF))
+        FSize = LOF(FF)
         lpos = 1
         Chunks = (FSize \ 31477) + 1
 
         For IFile = 1 To Chunks
             If IFile = Chunks Then
                 FLength = FSize - Seek(FF) + 1
-                BuffLength = InputString(FF, FLength)
+                Block = InputString(FF, FLength)
             Else
-                BuffLength = InputString(FF, 31477)
+                Block = InputString(FF, 31477)
             End If
             ' DoEvents after each block keeps the window responsive on large files.
             System.Windows.Forms.Application.DoEvents()
             StartPos = 1
             Do
-                iPos = InStr(StartPos, BuffLength, Newline)
+                iPos = InStr(StartPos, Block, Newline)
                 If iPos <> 0 Then
                     Cnt = Cnt + 1
-                    StartPos = iPos + FillLength
+                    StartPos = iPos + EOLLength
                 Else
                     lpos = lpos + StartPos - 1
                     Seek(FF, lpos)
@@ -981,7 +971,7 @@ nextone:
         FileClose(FF)
 
         ' Only the last block read is checked for a trailing line ending.
-        If Right(BuffLength, FillLength) <> Newline Then
+        If Right(Block, EOLLength) <> Newline Then
             Cnt = Cnt + 1
         End If
         FileLineCount = Cnt
@@ -1003,24 +993,24 @@ nextone:
 
         Dim FF As Short
         Dim FileLength As Integer
-        Dim LBuff, BuffLength As String
+        Dim Block As String
 
         FF = FreeFile()
         FileOpen(FF, strFile, OpenMode.Input)
-        FileLength = CInt(LOF(FF))
+        FileLength = LOF(FF)
         If FileLength > 1024 Then
-            BuffLength = InputString(FF, 1024)
+            Block = InputString(FF, 1024)
         Else
-            BuffLength = InputString(FF, FileLength)
+            Block = InputString(FF, FileLength)
         End If
 
-        If InStr(BuffLength, vbCrLf) Then
+        If InStr(Block, vbCrLf) Then
             FileEOLChars = vbCrLf
         Else
-            If InStr(BuffLength, vbCr) Then
+            If InStr(Block, vbCr) Then
                 FileEOLChars = vbCr
             Else
-                If InStr(BuffLength, vbLf) Then
+                If InStr(Block, vbLf) Then
                     FileEOLChars = vbLf
                 Else
                     FileEOLChars = vbNullString
@@ -1054,8 +1044,8 @@ nextone:
 
         strTemp = ""
         ' Get length of string
-        StrLength = CShort(Len(strWork))
-        If Len(strEncapChr) Then ELen = CShort(Len(strEncapChr))
+        StrLength = Len(strWork)
+        If Len(strEncapChr) Then ELen = Len(strEncapChr)
 
         ' And binds tighter than Or here. An empty string always resets the position, but running
         ' past the end resets it only in sequential mode (token 0).
@@ -1067,7 +1057,7 @@ nextone:
 
         If (intTokenNum > 0) Or (pos = 0) Then
             pos = 1
-            DLen = CShort(Len(strDelimitChr))
+            DLen = Len(strDelimitChr)
         End If
 
         Do
