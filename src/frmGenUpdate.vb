@@ -66,16 +66,16 @@ Friend Class frmGenUpdate
 
             Dim STmp As String
             Dim UnzipStr As String = ""
-            Dim I As Integer
+            Dim EntryCount As Integer
             Dim Ctr As Integer
-            Dim Q As Integer
-            Dim NR As Integer
+            Dim NoSpace As Integer
+            Dim VerPos As Integer
             Dim SizeReq As Integer
             Dim SrcFile As String
-            Dim ACMCmd As String
+            Dim PrevVersions As String
             Dim LinNum As Integer
             Dim DestDir As String
-            Dim JJ As Integer
+            Dim DriveNum As Integer
             Dim DFN As Integer
             Dim IniStr As String
             Dim TCt As Integer
@@ -103,17 +103,13 @@ Friend Class frmGenUpdate
             End If
 
             If StrAry.Length > 0 Then
-                STmp = StrAry(0)
-                DescAppName = STmp
+                DescAppName = StrAry(0)
                 Me.Text = DescAppName & " Update"
                 MsgBox("Please close all programs before proceeding.", , Me.Text)
                 AppName = StrAry(1)
-                STmp = StrAry(2)
-                ACMCmd = STmp
-                STmp = StrAry(3)
-                I = CInt(STmp)
-                STmp = StrAry(4)
-                SizeReq = CInt(Val(STmp))
+                PrevVersions = StrAry(2)
+                EntryCount = CInt(StrAry(3))
+                SizeReq = Val(StrAry(4))
                 ' Month and day are zero-padded but hour, minute and second are not, so the length
                 ' varies. A time of 9:05:07 gives "957".
                 CurDateTime = Date.Today.Month.ToString("0#") & Date.Today.Day.ToString("0#") & Date.Today.Year & TimeOfDay.Hour & TimeOfDay.Minute & TimeOfDay.Second
@@ -125,37 +121,37 @@ Friend Class frmGenUpdate
                     timFormUnload.Enabled = True
                     Exit Sub
                 End If
-                If ACMCmd <> "" Then
+                If PrevVersions <> "" Then
                     STmp = GetFileVersion(MainAppPath & AppName)
                     ' Both sides are wrapped in commas so only whole entries match. With
                     ' "1.2,1.3", version 1.2 matches but 1.20 does not, and there must be no
                     ' spaces around the commas.
-                    NR = InStr("," & ACMCmd & ",", "," & STmp & ",")
-                    If NR = 0 Then
-                        MsgBox("This update is configured to update versions:  " & ACMCmd & "  to  " & DescAppName & ".  You currently have version:  " & STmp & " installed.  Please upgrade your system to version:  " & ACMCmd & "  and run this update again.", , Me.Text)
+                    VerPos = InStr("," & PrevVersions & ",", "," & STmp & ",")
+                    If VerPos = 0 Then
+                        MsgBox("This update is configured to update versions:  " & PrevVersions & "  to  " & DescAppName & ".  You currently have version:  " & STmp & " installed.  Please upgrade your system to version:  " & PrevVersions & "  and run this update again.", , Me.Text)
                         timFormUnload.Enabled = True
                         Exit Sub
                     End If
                 End If
-                JJ = -1
+                DriveNum = -1
                 For Ctr = 0 To My.Computer.FileSystem.Drives.Count - 1
                     ' Drives are matched on the first two characters, the drive letter and colon.
-                    ' A path with no matching drive leaves JJ at -1, which counts as too little
-                    ' space.
+                    ' A path with no matching drive leaves DriveNum at -1, which counts as too
+                    ' little space.
                     If MainAppPath.Substring(0, 2).ToUpper() = My.Computer.FileSystem.Drives(Ctr).Name.Substring(0, 2).ToUpper() Then
-                        JJ = Ctr
+                        DriveNum = Ctr
                         Exit For
                     End If
                 Next Ctr
-                Q = 0
-                If JJ >= 0 Then
+                NoSpace = 0
+                If DriveNum >= 0 Then
                     ' SizeReq is in MB of 1,000,000 bytes, so 150 needs 150,000,000 free bytes.
                     ' Any value above 2147 overflows the Integer product and goes to Err_Handler.
-                    If My.Computer.FileSystem.Drives(JJ).AvailableFreeSpace < (SizeReq * 1000000) Then Q = 1
+                    If My.Computer.FileSystem.Drives(DriveNum).AvailableFreeSpace < (SizeReq * 1000000) Then NoSpace = 1
                 Else
-                    Q = 1
+                    NoSpace = 1
                 End If
-                If Q Then
+                If NoSpace Then
                     MsgBox("There is not enough free disk space available on this machine.  Clean off at least:  " & SizeReq & " MB and run the update again.")
                     GoTo End_UpdateLoad
                 End If
@@ -200,9 +196,7 @@ Friend Class frmGenUpdate
                 ' writes it only after cabarc has finished, so it is the signal that extraction is
                 ' done.
                 Do
-                    Q = 1
-
-                    Call Wait(Q)
+                    Call Wait(1)
 
                     ' The bar resets at 94 or more before adding 5, so it stays within 0 to 100
                     ' while waiting.
@@ -211,8 +205,7 @@ Friend Class frmGenUpdate
                     If Not (Me.Visible) Then GoTo End_UpdateLoad
                 Loop Until My.Computer.FileSystem.FileExists(SysRoot & "trcup\UPOVR.TXT")
 
-                Q = 3
-                Call Wait(Q)
+                Call Wait(3)
                 LinNum = 1
 
                 Me.Progbar.Value = 0
@@ -220,9 +213,9 @@ Friend Class frmGenUpdate
                 For TCt = 5 To StrAry.Length() - 1
                     If Not Me.Visible Then GoTo End_UpdateLoad
                     STmp = StrAry(TCt)
-                    Progbar.Value = (LinNum / I) * 100
+                    Progbar.Value = (LinNum / EntryCount) * 100
                     If STmp Like "DOSRUN*" Then
-                        lblUpdater.Text = "Running " & TEXTRACT(STmp, 2, "$") & "...  ( " & LinNum & " of " & I & " )"
+                        lblUpdater.Text = "Running " & TEXTRACT(STmp, 2, "$") & "...  ( " & LinNum & " of " & EntryCount & " )"
                         System.Windows.Forms.Application.DoEvents()
                         Dim UserPass As String
                         UserPass = TEXTRACT(STmp, 1, "$")
@@ -236,11 +229,10 @@ Friend Class frmGenUpdate
                         ChDir(Mid(FullFile, 1, InStrRev(FullFile, "\") - 1))
                         Call RunSetupPgm(FullFile & " " & Mid(MainAppPath, 1, Len(MainAppPath) - 1))
                         If UCase(FullFile) Like "*ZIPMAST.BAT" Then
-                            Q = 30
-                            Call Wait(Q)
+                            Call Wait(30)
                         End If
                     ElseIf STmp Like "IF * THEN RUN*" Then
-                        lblUpdater.Text = "Running " & TEXTRACT(STmp, 2, "$") & "...  ( " & LinNum & " of " & I & " )"
+                        lblUpdater.Text = "Running " & TEXTRACT(STmp, 2, "$") & "...  ( " & LinNum & " of " & EntryCount & " )"
                         System.Windows.Forms.Application.DoEvents()
                         ' The token between "IF " and the next space is compared with CurVerStr.
                         ' For "IF ALL THEN RUN$x.exe" the token is "ALL", which runs on every OS
@@ -254,10 +246,9 @@ Friend Class frmGenUpdate
                             RunFile = SysRoot & "trcup\" & STmp
                             Call RunSetupPgm(RunFile)
                         End If
-                        Q = 1
-                        Call Wait(Q)
+                        Call Wait(1)
                     Else
-                        lblUpdater.Text = "Copying " & TEXTRACT(STmp, 2, "$") & "...  ( " & LinNum & " of " & I & " )"
+                        lblUpdater.Text = "Copying " & TEXTRACT(STmp, 2, "$") & "...  ( " & LinNum & " of " & EntryCount & " )"
                         System.Windows.Forms.Application.DoEvents()
                         DestDir = TEXTRACT(STmp, 1, "$")
                         DestDir = UCase(DestDir)
@@ -287,8 +278,7 @@ Friend Class frmGenUpdate
                                 End If
                         End Select
 
-                        SrcFile = TEXTRACT(STmp, 2, "$")
-                        SrcFile = SysRoot & "trcup\" & SrcFile
+                        SrcFile = SysRoot & "trcup\" & TEXTRACT(STmp, 2, "$")
 
                         ' Files bound for a \DIES\ folder are copied with errors ignored and the
                         ' source is left in place. All others are moved, overwriting any existing
@@ -361,9 +351,9 @@ Friend Class frmGenUpdate
                 ' the reboot prompt.
                 StudioPath = MainAppPath.Remove(MainAppPath.Length - 1)
                 If My.Computer.FileSystem.FileExists(StudioPath & "\setup.exe") Then
-                    Dim studiosetupProcess As New System.Diagnostics.ProcessStartInfo
-                    studiosetupProcess.FileName = StudioPath & "\setup.exe"
-                    Dim studioSetupExe As Process = Process.Start(studiosetupProcess)
+                    Dim studioSetupInfo As New System.Diagnostics.ProcessStartInfo
+                    studioSetupInfo.FileName = StudioPath & "\setup.exe"
+                    Dim studioSetupExe As Process = Process.Start(studioSetupInfo)
                     studioSetupExe.WaitForInputIdle()
                     studioSetupExe.WaitForExit()
                 End If
@@ -414,17 +404,17 @@ Err_Handler:
 	''' Returns the number of non-overlapping occurrences of Delimiter, or 0 when there are none.
 	''' "a,b,c" with "," gives 2.
 	''' </summary>
-	Function DelimiterCount(ByRef Str_Renamed As String, ByRef Delimiter As String) As Integer
+	Function DelimiterCount(ByRef Source As String, ByRef Delimiter As String) As Integer
 		Dim NextStart As Integer
 		
 		DelimiterCount = 1
-		NextStart = InStr(Str_Renamed, Delimiter)
+		NextStart = InStr(Source, Delimiter)
 		If NextStart = 0 Then
 			DelimiterCount = 0
 			Exit Function
 		End If
 		While NextStart > 0
-			NextStart = InStr(NextStart + Len(Delimiter), Str_Renamed, Delimiter)
+			NextStart = InStr(NextStart + Len(Delimiter), Source, Delimiter)
 			DelimiterCount = DelimiterCount + 1
 		End While
 		DelimiterCount = DelimiterCount - 1
