@@ -123,7 +123,7 @@ Friend Class frmUpdatePrep
 		' Changing either folder disables Create until Compare runs again, so the selection always
 		' reflects the current pair of folders.
 		cmdCreate.Enabled = False
-Hell: 
+FINISH: 
 		Exit Sub
 ErrHand: 
 		Select Case Err.Number
@@ -131,9 +131,9 @@ ErrHand:
 			' path does not raise a dialog on every keystroke.
 			Case 76
 				If Index = 0 Then filOld.Enabled = False Else filUpdate.Enabled = False
-				Resume Hell
+				Resume FINISH
 		End Select
         MsgBox(Err.Description & Err.Number & " On txtPath_change")
-		Resume Hell
+		Resume FINISH
     End Sub
 End Class
