@@ -425,8 +425,6 @@ Module BNSFTUTIL
         '* Globals Used : none
         '**********************************************************************
 
-        Const constTitle As String = "Close_External_Application"
-
     End Function
 
     ' Syntactic sugar
