@@ -333,14 +333,9 @@ Friend Class frmGenUpdate
                         End If
 
                         If UCase(DestDir) Like "*.OCX" Or UCase(DestDir) Like "*.DLL" Then
-                            If NT = True Then
-                                ' regsvr32 from the system folder runs silently on the copied file.
-                                StrTmp = System.Environment.SystemDirectory & "\regsvr32.exe /s """ & DestDir & """"
-                                Call SyncShell(StrTmp, 5, False, True)
-                            Else
-                                StrTmp = System.Environment.SystemDirectory & "\regsvr32.exe /s """ & DestDir & """"
-                                Call SyncShell(StrTmp, 5, False, True)
-                            End If
+                            ' regsvr32 from the system folder runs silently on the copied file.
+                            StrTmp = System.Environment.SystemDirectory & "\regsvr32.exe /s """ & DestDir & """"
+                            Call SyncShell(StrTmp, 5, False, True)
                         End If
                     End If
                     LinNum = LinNum + 1
